@@ -1,0 +1,54 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BTamañoX As TrackBar
+    Friend WithEvents BTamañoY As TrackBar
+    Friend WithEvents BPosicionInicialX As TrackBar
+    Friend WithEvents BPosicionInicialY As TrackBar
+    Friend WithEvents LabelTamañoY As Label
+    Friend WithEvents LabelTamañoX As Label
+    Friend WithEvents BTamañoFuente As TrackBar
+    Friend WithEvents LabelTamañoFuete As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents LabelMargen As Label
+    Friend WithEvents LabelMTamañoFuente As Label
+    Friend WithEvents CNegrita As CheckBox
+    Friend WithEvents CCursiva As CheckBox
+    Friend WithEvents LabelMHagaClickSobre As Label
+    Friend WithEvents BAnterior As Button
+    Friend WithEvents BSiguiente As Button
+    Friend WithEvents ONumeros As RadioButton
+    Friend WithEvents OMayusculas As RadioButton
+    Friend WithEvents OMinusculas As RadioButton
+    Friend WithEvents BSubir As Button
+    Friend WithEvents BBajar As Button
+    Friend WithEvents BIzquierda As Button
+    Friend WithEvents BDerecha As Button
+    Friend WithEvents BCargar As Button
+    Friend WithEvents BGuardar As Button
+    Friend WithEvents BNuevo As Button
+    Friend WithEvents BGenerar As Button
+    Friend WithEvents NombreFuente As ComboBox
+    Friend WithEvents LabelMFuente As Label
+    Friend WithEvents SaveFile As SaveFileDialog
+    Friend WithEvents OpenFile As OpenFileDialog
+    Friend WithEvents LinkLabel1 As LinkLabel
+    Friend WithEvents LabelMCaracter As Label
+    Friend WithEvents LabelCaracter As Label
+    Friend WithEvents AutoTamaño As CheckBox
+    Friend WithEvents AutoCentradoHorizontal As CheckBox
+    Friend WithEvents AutoCentradoVertical As CheckBox
+    Friend WithEvents EliminarMargen As CheckBox
+    Friend WithEvents LabelPosicionX As Label
+    Friend WithEvents LabelPosicionY As Label
+    Friend WithEvents LabelModo As Label
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents MenuArchi As ToolStripMenuItem
+    Friend WithEvents MenuNuevo As ToolStripMenuItem
+    Friend WithEvents MenuCargar As ToolStripMenuItem
+    Friend WithEvents MenuGuardar As ToolStripMenuItem
+End Class
