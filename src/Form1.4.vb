@@ -148,7 +148,7 @@ Partial Public Class Form1
         If ModoEdicion = False OrElse MsgBox(MsgNuevo(CInt(MenuIngles.Checked) * -1), MsgBoxStyle.OkCancel) <> MsgBoxResult.Cancel Then
             PreparaModoCrear()
             ' With no character set chosen, numbers become the default.
-            If OMayusculas.Checked = False And OMinusculas.Checked = False And ODigitos1.Checked = False And ODigitos2.Checked = False Then
+            If OMayusculas.Checked = False And OMinusculas.Checked = False And ODigitos1.Checked = False And ODigitos1.Checked = False Then
                 ONumeros.Checked = True : CargaConfiguracion()
             End If
             If ODigitos1.Checked = False And ODigitos1.Checked = False Then
@@ -346,8 +346,8 @@ Partial Public Class Form1
             End If
             Dim PixelesTotales As Integer = BitsPorByte - 1
             ' Number of horizontal bytes per row, rounded up. With 10 pixels and 6 bits: Int(10/6
-            ' + 0.999) = 2, so the end is 2 * 5 - 1 = 9, giving X = 0 and 6, i.e. two bytes.
-            PosicionXFinal = CInt(Int(((TamañoX + 1) / BitsPorByte) + 0.999) * (PixelesTotales) - 1)
+            ' + 0.999) = 2, so the end is 2 * 6 - 1 = 11, giving X = 0 and 6, i.e. two bytes.
+            PosicionXFinal = CInt(Int(((TamañoX + 1) / BitsPorByte) + 0.999) * (BitsPorByte) - 1)
             PosicionYFinal = TamañoY
             For Indice As Integer = 0 To NumeroCaracteres
                 ' The image is turned 180 degrees only for encoding, and the matching turn after
@@ -407,9 +407,9 @@ Partial Public Class Form1
             Next Indice
         Else
             PosicionXFinal = TamañoX
-            ' Rows are packed vertically 8 per byte. With 16 rows: Int(16/8 + 0.999) * 7 = 14,
+            ' Rows are packed vertically 8 per byte. With 16 rows: Int(16/8 + 0.999) * 8 - 1 = 15,
             ' giving Y = 0 and 8, i.e. two lines per character.
-            PosicionYFinal = CInt(Int(((TamañoY + 1) / 8) + 0.999) * 7)
+            PosicionYFinal = CInt(Int(((TamañoY + 1) / 8) + 0.999) * 8 - 1)
             For Indice As Integer = 0 To NumeroCaracteres
                 If OpcionesCodigo.PinesArriba.Checked Then Imagen(Indice).RotateFlip(RotateFlipType.Rotate180FlipNone)
 

@@ -57,7 +57,7 @@ Friend Module Ventana
         Dim reloj As New Timer With {.Interval = 50}
         AddHandler reloj.Tick,
             Sub()
-                Dim dialogo As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not abiertos.Contains(x))
+                Dim dialogo As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso Not abiertos.Contains(x))
                 If dialogo Is Nothing OrElse textos.Count >= respuestas.Length Then Return
                 abiertos.Add(dialogo)
                 Dim mensaje As FieldInfo = dialogo.GetType().GetField("msgbox_text", Todo)
@@ -81,7 +81,7 @@ Friend Module Ventana
 
     ''' <summary>Types the text into the dialog's first box and presses its button.</summary>
     Friend Sub Escribir(dialogo As Form, texto As String, boton As String)
-        Dim caja As Control = dialogo.Controls.Cast(Of Control).First(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox)
+        Dim caja As Control = dialogo.Controls.Cast(Of Control).First(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
         caja.Text = texto
         Pulsar(dialogo, boton)
     End Sub
@@ -129,6 +129,33 @@ Friend Module Ventana
             filas.Add(fila)
         Next
         Return String.Join(vbLf, filas)
+    End Function
+
+End Module
+
+''' <summary>Small .K2Font files laid out as GuardaArchivo writes them.</summary>
+Friend Module Archivos
+
+    ''' <summary>
+    ''' A file of ten digits, ancho by alto pixels, font "Microsoft Sans Serif" and Modo 1
+    ''' (Numeros). Digit 0 holds the given hex rows (missing rows are blank); the others are blank.
+    ''' </summary>
+    Friend Function Digitos(ancho As Integer, alto As Integer, ParamArray filas As String()) As String
+        Dim lineas As New List(Of String) From {"", CStr(ancho - 1), CStr(alto - 1), "25", "30", "7", "7", "Microsoft Sans Serif", "1", "0", ""}
+        For indice As Integer = 0 To 9
+            For y As Integer = 0 To alto - 1
+                lineas.Add(If(indice = 0 AndAlso y < filas.Length, filas(y), "0"))
+            Next
+        Next
+        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".K2Font")
+        IO.File.WriteAllText(ruta, String.Join(vbCrLf, lineas) & vbCrLf)
+        Return ruta
+    End Function
+
+    ''' <summary>Opens the file with Cargar and the Open dialog, as a user would.</summary>
+    Friend Function Cargar(f As Form1, ruta As String) As Form1
+        Responder(Sub() f.BCargar.PerformClick(), Sub(d) Escribir(d, ruta, "Open"))
+        Return f
     End Function
 
 End Module
