@@ -148,10 +148,10 @@ Partial Public Class Form1
         If ModoEdicion = False OrElse MsgBox(MsgNuevo(CInt(MenuIngles.Checked) * -1), MsgBoxStyle.OkCancel) <> MsgBoxResult.Cancel Then
             PreparaModoCrear()
             ' With no character set chosen, numbers become the default.
-            If OMayusculas.Checked = False And OMinusculas.Checked = False And ODigitos1.Checked = False And ODigitos1.Checked = False Then
+            If OMayusculas.Checked = False And OMinusculas.Checked = False And ODigitos1.Checked = False And ODigitos2.Checked = False Then
                 ONumeros.Checked = True : CargaConfiguracion()
             End If
-            If ODigitos1.Checked = False And ODigitos1.Checked = False Then
+            If ODigitos1.Checked = False And ODigitos2.Checked = False Then
                 ActivaControlesCrearTexto(False) : CreaDiseños()
             Else
                 ActivaControlesCrearDigitos() : CreaDigitos()

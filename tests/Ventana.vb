@@ -117,6 +117,26 @@ Friend Module Ventana
         Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Function
 
+    ''' <summary>Moves a bar as the user's drag would, raising Scroll.</summary>
+    Friend Sub Mover(barra As TrackBar, valor As Integer)
+        barra.Value = valor
+        Evento(barra, "OnScroll", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>A click on a check button: it toggles, then raises Click.</summary>
+    Friend Sub Marcar(casilla As CheckBox)
+        Evento(casilla, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Ctrl+Z, as the key press reaches the form.</summary>
+    Friend Sub Deshacer(f As Form1)
+        Evento(f, "OnKeyPress", New KeyPressEventArgs(Chr(26)))
+    End Sub
+
+    Friend Function Tinta(f As Form1, indice As Integer) As Integer
+        Return Pixeles(f, indice).Count(Function(c) c = "#"c)
+    End Function
+
     ''' <summary>The glyph's pixels, a row a line: "#" for ink, "." for white.</summary>
     Friend Function Pixeles(f As Form1, indice As Integer) As String
         Dim imagen As Bitmap = Privado(Of Bitmap())(f, "Imagen")(indice)
