@@ -46,9 +46,9 @@ Partial Class CrearCodigo
         '
         'TextBox1
         '
-        Me.TextBox1.Location = New System.Drawing.Point(160, 12)
+        Me.TextBox1.Location = New System.Drawing.Point(170, 12)
         Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(110, 20)
+        Me.TextBox1.Size = New System.Drawing.Size(100, 20)
         Me.TextBox1.TabIndex = 1
         '
         'GroupFormato
