@@ -13,7 +13,7 @@ Public Class UtilRegistry
     ''' description, its DefaultIcon the program, and shell\open\command opens the file with it.
     ''' </summary>
     Public Shared Sub AsociarExtension(ByVal extension As String, ByVal rutaAplicacion As String, ByVal descripcion As String)
-        Dim tipo As String = extension.TrimStart("."c) & "file"
+        Dim tipo As String = TipoDeArchivo(extension)
         Using claveExtension As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(extension)
             claveExtension.SetValue("", tipo)
         End Using
@@ -30,7 +30,11 @@ Public Class UtilRegistry
 
     Public Shared Sub DesasociarExtension(ByVal extension As String)
         Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree(extension, False)
-        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree(extension.TrimStart("."c) & "file", False)
+        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree(TipoDeArchivo(extension), False)
     End Sub
+
+    Private Shared Function TipoDeArchivo(ByVal extension As String) As String
+        Return extension.TrimStart("."c) & "file"
+    End Function
 
 End Class
