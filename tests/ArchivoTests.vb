@@ -1,10 +1,6 @@
 ''' <summary>Guardar and Cargar of .K2Font files, a file on the command line, and closing.</summary>
 Public Class ArchivoTests
 
-    Private Shared Function Ruta() As String
-        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".K2Font")
-    End Function
-
     ''' <summary>Guardar, with the path typed into the Save dialog.</summary>
     Private Shared Function Guardar(f As Form1) As String
         Dim archivo As String = Ruta()
@@ -32,9 +28,9 @@ Public Class ArchivoTests
         Assert.Equal({"", "7", "7", "25", "30", "7", "7", "Microsoft Sans Serif", "138", "2", ""}, lineas.Take(11))
         Assert.Equal(11 + 26 * 8, lineas.Length)
         For i As Integer = 0 To 25
-            Dim filas As String() = Pixeles(f, i).Split(CChar(vbLf))
+            Dim imagen As String() = Filas(f, i)
             For y As Integer = 0 To 7
-                Assert.Equal(Convert.ToInt64(filas(y).Replace("#", "1").Replace(".", "0"), 2).ToString("X"), lineas(11 + i * 8 + y))
+                Assert.Equal(Convert.ToInt64(imagen(y).Replace("#", "1").Replace(".", "0"), 2).ToString("X"), lineas(11 + i * 8 + y))
             Next
         Next
 

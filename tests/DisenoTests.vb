@@ -1,10 +1,6 @@
 ''' <summary>Character sets, the design controls and the selection of a glyph.</summary>
 Public Class DisenoTests
 
-    Private Shared Function Filas(f As Form1, indice As Integer) As String()
-        Return Pixeles(f, indice).Split(CChar(vbLf))
-    End Function
-
     <Fact>
     Public Sub CadaJuegoDaSusImagenes()
         Dim f As Form1 = Nuevo()
@@ -117,7 +113,8 @@ Public Class DisenoTests
 
         Assert.False(f.BPosicionInicialX.Enabled)
         For i As Integer = 0 To 9
-            Dim columnas As String = New String(Enumerable.Range(0, 20).Select(Function(x) If(Filas(f, i).Any(Function(fila) fila(x) = "#"c), "#"c, "."c)).ToArray())
+            Dim imagen As String() = Filas(f, i)
+            Dim columnas As String = New String(Enumerable.Range(0, 20).Select(Function(x) If(imagen.Any(Function(fila) fila(x) = "#"c), "#"c, "."c)).ToArray())
             Dim izquierda As Integer = columnas.IndexOf("#"c)
             Dim derecha As Integer = 19 - columnas.LastIndexOf("#"c)
             Assert.InRange(derecha - izquierda, 0, 1)

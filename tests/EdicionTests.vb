@@ -2,7 +2,7 @@
 Public Class EdicionTests
 
     Private Shared Function Pixel(f As Form1, x As Integer, y As Integer) As Char
-        Return Pixeles(f, 0).Split(CChar(vbLf))(y)(x)
+        Return Filas(f, 0)(y)(x)
     End Function
 
     Private Shared Function Contrario(pixel As Char) As Char
@@ -38,7 +38,7 @@ Public Class EdicionTests
             Evento(f, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, Celda(f, x, 7).X, Celda(f, x, 7).Y, 0))
         Next
         Evento(f, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, Celda(f, 4, 7).X, Celda(f, 4, 7).Y, 0))
-        Assert.Equal(New String(pintura, 4), Pixeles(f, 0).Split(CChar(vbLf))(7).Substring(1, 4))
+        Assert.Equal(New String(pintura, 4), Filas(f, 0)(7).Substring(1, 4))
         Cerrar(f)
     End Sub
 
@@ -60,20 +60,20 @@ Public Class EdicionTests
     <Fact>
     Public Sub LasFlechasDesplazanElCaracterYCtrlZLoDeshace()
         Dim f As Form1 = Editar()
-        Dim original As String() = Pixeles(f, 0).Split(CChar(vbLf))
+        Dim original As String() = Filas(f, 0)
 
         f.BDerecha.PerformClick()
-        Assert.Equal(original.Select(Function(fila) "." & fila.Substring(0, 7)), Pixeles(f, 0).Split(CChar(vbLf)))
+        Assert.Equal(original.Select(Function(fila) "." & fila.Substring(0, 7)), Filas(f, 0))
         f.BBajar.PerformClick()
-        Assert.Equal("........", Pixeles(f, 0).Split(CChar(vbLf))(0))
+        Assert.Equal("........", Filas(f, 0)(0))
         Deshacer(f)
         Deshacer(f)
-        Assert.Equal(original, Pixeles(f, 0).Split(CChar(vbLf)))
+        Assert.Equal(original, Filas(f, 0))
 
         f.BIzquierda.PerformClick()
-        Assert.Equal(original.Select(Function(fila) fila.Substring(1) & "."), Pixeles(f, 0).Split(CChar(vbLf)))
+        Assert.Equal(original.Select(Function(fila) fila.Substring(1) & "."), Filas(f, 0))
         f.BSubir.PerformClick()
-        Assert.Equal(original.Skip(1).Select(Function(fila) fila.Substring(1) & "."), Pixeles(f, 0).Split(CChar(vbLf)).Take(7))
+        Assert.Equal(original.Skip(1).Select(Function(fila) fila.Substring(1) & "."), Filas(f, 0).Take(7))
         Cerrar(f)
     End Sub
 

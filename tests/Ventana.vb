@@ -69,7 +69,7 @@ Friend Module Ventana
             accion()
             Esperar()
         Finally
-            reloj.Stop()
+            reloj.Dispose()
         End Try
         Return textos
     End Function
@@ -133,6 +133,11 @@ Friend Module Ventana
         Evento(f, "OnKeyPress", New KeyPressEventArgs(Chr(26)))
     End Sub
 
+    ''' <summary>The glyph's rows, as Pixeles shows them.</summary>
+    Friend Function Filas(f As Form1, indice As Integer) As String()
+        Return Pixeles(f, indice).Split(CChar(vbLf))
+    End Function
+
     Friend Function Tinta(f As Form1, indice As Integer) As Integer
         Return Pixeles(f, indice).Count(Function(c) c = "#"c)
     End Function
@@ -140,15 +145,15 @@ Friend Module Ventana
     ''' <summary>The glyph's pixels, a row a line: "#" for ink, "." for white.</summary>
     Friend Function Pixeles(f As Form1, indice As Integer) As String
         Dim imagen As Bitmap = Privado(Of Bitmap())(f, "Imagen")(indice)
-        Dim filas As New List(Of String)
+        Dim lineas As New List(Of String)
         For y As Integer = 0 To imagen.Height - 1
             Dim fila As String = ""
             For x As Integer = 0 To imagen.Width - 1
                 fila &= If(imagen.GetPixel(x, y).ToArgb() = Color.White.ToArgb(), ".", "#")
             Next
-            filas.Add(fila)
+            lineas.Add(fila)
         Next
-        Return String.Join(vbLf, filas)
+        Return String.Join(vbLf, lineas)
     End Function
 
 End Module
@@ -167,9 +172,14 @@ Friend Module Archivos
                 lineas.Add(If(indice = 0 AndAlso y < filas.Length, filas(y), "0"))
             Next
         Next
-        Dim ruta As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".K2Font")
-        IO.File.WriteAllText(ruta, String.Join(vbCrLf, lineas) & vbCrLf)
-        Return ruta
+        Dim archivo As String = Ruta()
+        IO.File.WriteAllText(archivo, String.Join(vbCrLf, lineas) & vbCrLf)
+        Return archivo
+    End Function
+
+    ''' <summary>A new .K2Font path in the temporary folder.</summary>
+    Friend Function Ruta() As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".K2Font")
     End Function
 
     ''' <summary>Opens the file with Cargar and the Open dialog, as a user would.</summary>
