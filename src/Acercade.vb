@@ -6,9 +6,15 @@ Public Class Acercade
 
     ''' <summary>
     ''' Opens the maker's page in the default browser; donations are made there.
+    ''' Where the system can't open an address itself (Mono on Linux), the desktop's xdg-open does.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Process.Start("http://www.pribetra.net")
+        Dim pagina As String = "http://www.pribetra.net"
+        Try
+            Process.Start(pagina)
+        Catch ex As System.ComponentModel.Win32Exception
+            Process.Start("xdg-open", pagina)
+        End Try
     End Sub
 
 End Class

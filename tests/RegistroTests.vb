@@ -21,6 +21,7 @@ Public Class RegistroTests
         Assert.Equal("Caracteres para MSP430", Valor(tipo))
         Assert.Equal(programa & ",0", Valor(tipo & "\DefaultIcon"))
         Assert.Equal(Chr(34) & programa & Chr(34) & " " & Chr(34) & "%1" & Chr(34), Valor(tipo & "\shell\open\command"))
+        Assert.True(IO.File.Exists(programa), programa)
 
         f.MenuAsociarArchivos.Checked = False
         manejador.Invoke(f, {f.MenuAsociarArchivos, EventArgs.Empty})
