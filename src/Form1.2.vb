@@ -45,6 +45,7 @@ Partial Public Class Form1
             Fuentes = DirectCast(Familia(i), FontFamily)
             Try
                 Dim Prueba2 As New Font(Fuentes.Name, 8)
+                Prueba2.Dispose()
                 NombreFuente.Items.Add(Fuentes.Name)
             Catch ex As System.Exception
             End Try
@@ -68,15 +69,13 @@ Partial Public Class Form1
         ' Compruebo si el parámetro es un archivo con la ruta entre "
         If Llamada <> "" Then
 
-            ' FileName receives the command line before the quotes are removed, so it keeps them.
-            SaveFile.FileName = Llamada
-
             Dim Tamaño As Integer = Llamada.Length
             ' The bound is the original length. After a quote is removed the string is shorter,
             ' and Mid past its end returns an empty string instead of failing.
             For j As Integer = 1 To Tamaño
                 If Mid(Llamada, j, 1) = Chr(34) Then Llamada = Mid(Llamada, 1, j - 1) & Mid(Llamada, j + 1)
             Next
+            SaveFile.FileName = Llamada
         End If
 
 
@@ -427,9 +426,10 @@ Partial Public Class Form1
 
             If AutoTamaño.Checked = True Then
                 ' Maximum / 2 is a Double, so the comparison is done in Double. Turning the option
-                ' on moves X down and Y up by half the range, clamped to the bar limits. With
-                ' Maximum 20, X 14 becomes 4 and turning it off gives 14 back. X 6 clamps to 0,
-                ' and turning it off gives 10, not 6.
+                ' on moves X down and Y up by half the range, clamped to the bar limits, and
+                ' turning it off moves them back, clamped the same way. With Maximum 20, X 14
+                ' becomes 4 and turning it off gives 14 back. X 6 clamps to 0, and turning it off
+                ' gives 10, not 6.
                 If BPosicionInicialX.Value - BPosicionInicialX.Maximum / 2 < 0 Then
                     BPosicionInicialX.Value = 0
                 Else
@@ -445,8 +445,8 @@ Partial Public Class Form1
                 ' match.
                 LabelMargen.Text = LabelPosicionTextoMargen(MenuIngles.Checked * -1)
             Else
-                BPosicionInicialX.Value = BPosicionInicialX.Value + BPosicionInicialX.Maximum / 2
-                BPosicionInicialY.Value = BPosicionInicialY.Value - BPosicionInicialY.Maximum / 2
+                BPosicionInicialX.Value = Math.Min(BPosicionInicialX.Value + BPosicionInicialX.Maximum / 2, BPosicionInicialX.Maximum)
+                BPosicionInicialY.Value = Math.Max(BPosicionInicialY.Value - BPosicionInicialY.Maximum / 2, 0)
                 LabelMargen.Text = LabelPosicionTextoPosicion(MenuIngles.Checked * -1)
             End If
 

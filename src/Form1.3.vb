@@ -66,6 +66,8 @@ Partial Public Class Form1
 
         NumeroCaracteres = 9
         ComienzoAcsii = 48
+        ' This keeps the selection valid after switching from a set of letters.
+        If ImagenSeleccionada > NumeroCaracteres Then ImagenSeleccionada = 0
 
         TamañoCaracter = BTamañoFuente.Value
         Px = BPosicionInicialX.Value
@@ -634,7 +636,9 @@ Partial Public Class Form1
             y = MargenSuperior + ((TamañoY + DistanciaEntreImagenes) * Int(i / 10))
 
             If ImagenSeleccionada = i Then
-                CreateGraphics.DrawImage(ColoreaImagen(Imagen(i)), x, y)
+                Using Coloreada As Bitmap = ColoreaImagen(Imagen(i))
+                    CreateGraphics.DrawImage(Coloreada, x, y)
+                End Using
             Else
                 CreateGraphics.DrawImage(Imagen(i), x, y)
             End If
@@ -680,8 +684,8 @@ Partial Public Class Form1
                 End If
                 CreateGraphics.DrawImage(Bi, XEjemplo, AVE, EFMC, AHE)
 
-                ' Characters below the start of the set get no hit rectangle.
-                If IndiceCaracter > -1 Then
+                ' Characters outside the set get no hit rectangle.
+                If IndiceCaracter > -1 And IndiceCaracter <= NumeroCaracteres Then
                     PosicionEjemplo(i) = New Rectangle(XEjemplo, AVE, EFMC, AHE)
                     AsciiEjemplo(i) = IndiceCaracter
                 Else
@@ -690,6 +694,8 @@ Partial Public Class Form1
                 End If
             End If
         Next
+        g.Dispose()
+        Bi.Dispose()
 
     End Sub
 

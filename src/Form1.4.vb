@@ -172,7 +172,7 @@ Partial Public Class Form1
         SaveFile.FileName = ""
         SaveFile.InitialDirectory = DirectorioArchivos
         If SaveFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            DirectorioArchivos = SaveFile.InitialDirectory : GuardaConfiguracion(TiposDeEjemplos.Directorio)
+            DirectorioArchivos = IO.Path.GetDirectoryName(SaveFile.FileName) : GuardaConfiguracion(TiposDeEjemplos.Directorio)
             ' The file is opened for Append, so an existing file is deleted first. Otherwise the
             ' new font would be appended after the old one.
             If CStr(Dir(SaveFile.FileName)) <> "" Then Kill(SaveFile.FileName)
@@ -234,7 +234,7 @@ Partial Public Class Form1
         OpenFile.FileName = ""
         OpenFile.InitialDirectory = DirectorioArchivos
         If OpenFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            DirectorioArchivos = OpenFile.InitialDirectory
+            DirectorioArchivos = IO.Path.GetDirectoryName(OpenFile.FileName)
             GuardaConfiguracion(TiposDeEjemplos.Directorio)
             Carga(OpenFile.FileName)
             SaveFile.FileName = OpenFile.FileName

@@ -40,7 +40,12 @@ Partial Public Class Form1
 
                 p.StartInfo = info
 
-                p.Start()
+                ' Cancelling the elevation prompt throws here, and this instance stays open.
+                Try
+                    p.Start()
+                Catch ex As System.ComponentModel.Win32Exception
+                    Return
+                End Try
 
                 ' Closing the main form ends this non-elevated instance, so only the elevated copy
                 ' keeps running.
@@ -116,6 +121,7 @@ Partial Public Class Form1
             NumeroDesacer = 20
 
             'Mueve las imagenes un puesto hacia abajo
+            ImagenDesacer(1).Dispose()
             For n As Integer = 1 To 19
                 ImagenDesacer(n) = ImagenDesacer(n + 1)
                 CaracterDesacer(n) = CaracterDesacer(n + 1)
@@ -150,7 +156,8 @@ Partial Public Class Form1
         Else
 
             ' The saved bitmap object itself becomes the current image, and the entry is then
-            ' popped.
+            ' popped. The replaced image is released.
+            Imagen(CaracterDesacer(NumeroDesacer)).Dispose()
             Imagen(CaracterDesacer(NumeroDesacer)) = ImagenDesacer(NumeroDesacer)
 
             NumeroDesacer -= 1

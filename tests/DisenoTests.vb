@@ -38,6 +38,18 @@ Public Class DisenoTests
         Esperar()
         Assert.NotEqual(moderno, Pixeles(f, 8))
         Assert.Equal("3", f.LabelTamañoFuete.Text)
+
+        ' A file of capitals saved at Z, opened from digit mode: after Nuevo, digit mode starts
+        ' again from a digit.
+        Dim letras As New List(Of String) From {"", "7", "7", "25", "30", "7", "7", "Microsoft Sans Serif", "2", "25", ""}
+        letras.AddRange(Enumerable.Repeat("FF", 26 * 8))
+        Dim archivo As String = Ruta()
+        IO.File.WriteAllLines(archivo, letras)
+        Cargar(f, archivo)
+        Responder(Sub() f.BNuevo.PerformClick(), Sub(d) Pulsar(d, "OK"))
+        f.ODigitos1.PerformClick()
+        Esperar()
+        Assert.Equal("0", f.LabelCaracter.Text)
         Cerrar(f)
     End Sub
 
@@ -101,6 +113,13 @@ Public Class DisenoTests
         Assert.Equal({25, 30}, {f.BPosicionInicialX.Value, f.BPosicionInicialY.Value})
         Assert.Equal("Posición Fuente", f.LabelMargen.Text)
         Assert.True(f.BTamañoX.Enabled)
+
+        ' Margins at the far ends of their bars give positions inside the bars' range.
+        Marcar(f.AutoTamaño)
+        Mover(f.BPosicionInicialX, 50)
+        Mover(f.BPosicionInicialY, 0)
+        Marcar(f.AutoTamaño)
+        Assert.Equal({50, 0}, {f.BPosicionInicialX.Value, f.BPosicionInicialY.Value})
         Cerrar(f)
     End Sub
 
@@ -142,6 +161,14 @@ Public Class DisenoTests
         Esperar()
         Clic(f, Privado(Of Rectangle())(f, "PosicionEjemplo")(1).Location + New Size(1, 1))
         Assert.Equal("J", f.LabelCaracter.Text)
+
+        ' A character of the sample text outside the set, here ":" among the digits, selects
+        ' nothing.
+        f.ONumeros.PerformClick()
+        Responder(Sub() f.MenuEjemploNumeros.PerformClick(), Sub(d) Escribir(d, "1:", "OK"))
+        Dim primero As Rectangle = Privado(Of Rectangle())(f, "PosicionEjemplo")(0)
+        Clic(f, primero.Location + New Size(primero.Width + 1, 1))
+        Assert.Equal("9", f.LabelCaracter.Text)
         Cerrar(f)
     End Sub
 
