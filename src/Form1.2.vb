@@ -584,6 +584,8 @@ Partial Public Class Form1
         ' Estado inicial
         ModoEdicion = True
         EdicionCaracter = False
+        ' Undo starts empty, so it never brings back an image of an earlier set or size.
+        NumeroDesacer = 0
 
         LabelModo.Visible = True
 

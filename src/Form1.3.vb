@@ -361,7 +361,9 @@ Partial Public Class Form1
 
             End If
 
-            ' All ten digit bitmaps are always rebuilt, regardless of the selection.
+            ' All ten digit bitmaps are always rebuilt, regardless of the selection. The old ones are
+            ' released.
+            If Imagen(i) IsNot Nothing Then Imagen(i).Dispose()
             Imagen(i) = Bi
             g.Dispose()
 
@@ -554,6 +556,7 @@ Partial Public Class Form1
             PresentaLabes()
 
             For x = 0 To NumeroCaracteres
+                If Imagen(x) IsNot Nothing Then Imagen(x).Dispose()
                 Imagen(x) = New Bitmap(TamañoX + 1, TamañoY + 1)
                 g = Graphics.FromImage(Imagen(x))
                 g.Clear(Color.White)
@@ -597,6 +600,7 @@ Partial Public Class Form1
                 g.Dispose()
 
             Next
+            NuevaFuente.Dispose()
 
             PresentaImagenes()
             PresentaAmpliacion()

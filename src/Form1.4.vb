@@ -295,6 +295,7 @@ Partial Public Class Form1
         End If
         LineInput(1)
         For IndiceImagen As Integer = 0 To NumeroCaracteres
+            If Imagen(IndiceImagen) IsNot Nothing Then Imagen(IndiceImagen).Dispose()
             Imagen(IndiceImagen) = New Bitmap(TamañoX + 1, TamañoY + 1)
             For PosicionY As Integer = 0 To TamañoY
                 ' The "&H" prefix makes CLng parse the text that Hex() wrote.

@@ -118,6 +118,13 @@ Public Class EdicionTests
         Assert.NotEqual(editado, Pixeles(f, 0))
         Assert.False(f.LabelModo.Visible)
         Assert.True(f.BTamañoX.Enabled)
+
+        ' Ctrl+Z in the next edit doesn't bring back the glyph edited before Nuevo.
+        Mover(f.BTamañoX, 12)
+        Responder(Sub() Clic(f, Celda(f, 0, 0)), Sub(d) Pulsar(d, "OK"))
+        Dim nuevo As String = Pixeles(f, 0)
+        Deshacer(f)
+        Assert.Equal(nuevo, Pixeles(f, 0))
         Cerrar(f)
     End Sub
 
