@@ -207,11 +207,11 @@ Partial Public Class Form1
     ' *******************************************************************************************************
     ' *******************************************************************************************************
 
-    Private Sub CNegrita_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CNegrita.Click
+    Private Sub CNegrita_Click(sender As System.Object, e As System.EventArgs) Handles CNegrita.Click
         CreaDiseños()
     End Sub
 
-    Private Sub CCursiva_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CCursiva.Click
+    Private Sub CCursiva_Click(sender As System.Object, e As System.EventArgs) Handles CCursiva.Click
         CreaDiseños()
 
     End Sub
@@ -220,7 +220,7 @@ Partial Public Class Form1
 
 
         ' Lowering Maximum below the current Value pulls Value down to Maximum. Text mode allows
-        ' up to 65 and segment digits up to 20 (see Odigitos1_Click).
+        ' up to 65 and segment digits up to 20 (see ODigitos1_Click).
         BTamañoFuente.Maximum = 65
 
         If Inicializar = True And AutoTamaño.Checked = False Then
@@ -287,7 +287,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Odigitos1_Click(sender As Object, e As EventArgs) Handles ODigitos1.Click
+    Private Sub ODigitos1_Click(sender As Object, e As EventArgs) Handles ODigitos1.Click
 
         ' Only a change from a text mode resets the bars. Switching between ODigitos1 and
         ' ODigitos2 keeps the current thickness and position, but CreaDigitos runs on every click.
@@ -308,7 +308,7 @@ Partial Public Class Form1
         UltimoEsDigito = True
     End Sub
 
-    Private Sub Odigitos2_Click(sender As Object, e As EventArgs) Handles ODigitos2.Click
+    Private Sub ODigitos2_Click(sender As Object, e As EventArgs) Handles ODigitos2.Click
 
         If UltimoEsDigito = False Then
             BTamañoFuente.Maximum = 20
@@ -406,7 +406,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub EliminarMargen_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles EliminarMargen.Click
+    Private Sub EliminarMargen_Click(sender As System.Object, e As System.EventArgs) Handles EliminarMargen.Click
 
         CreaDiseños()
 
@@ -417,7 +417,7 @@ Partial Public Class Form1
     ''' Checked in code, as ActivaControlesCrearDigitos does, never reaches it. The same applies to
     ''' CNegrita, CCursiva, EliminarMargen and both AutoCentrado boxes.
     ''' </summary>
-    Private Sub AutoTamaño_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles AutoTamaño.Click
+    Private Sub AutoTamaño_Click(sender As System.Object, e As System.EventArgs) Handles AutoTamaño.Click
 
         If Bloquea = False Then
 
@@ -458,12 +458,12 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub AutoCentradoHorizontal_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles AutoCentradoHorizontal.Click
+    Private Sub AutoCentradoHorizontal_Click(sender As System.Object, e As System.EventArgs) Handles AutoCentradoHorizontal.Click
         ActivarBarras()
         CreaDiseños()
     End Sub
 
-    Private Sub AutoCentradoVertical_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles AutoCentradoVertical.Click
+    Private Sub AutoCentradoVertical_Click(sender As System.Object, e As System.EventArgs) Handles AutoCentradoVertical.Click
         ActivarBarras()
         CreaDiseños()
     End Sub
@@ -472,20 +472,20 @@ Partial Public Class Form1
     ' *******************************************************************************************************
     ' *******************************************************************************************************
 
-    Private Sub NuevoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MenuNuevo.Click
+    Private Sub MenuNuevo_Click(sender As System.Object, e As System.EventArgs) Handles MenuNuevo.Click
         NuevoArchivo()
     End Sub
 
-    Private Sub CargarToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MenuCargar.Click
+    Private Sub MenuCargar_Click(sender As System.Object, e As System.EventArgs) Handles MenuCargar.Click
         CargaArchivo()
     End Sub
 
-    Private Sub GuardarToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MenuGuardar.Click
+    Private Sub MenuGuardar_Click(sender As System.Object, e As System.EventArgs) Handles MenuGuardar.Click
 
         GuardaArchivo()
     End Sub
 
-    Private Sub SalirToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles MenuSalir.Click
+    Private Sub MenuSalir_Click(sender As Object, e As System.EventArgs) Handles MenuSalir.Click
 
         Me.Close()
 
@@ -493,21 +493,21 @@ Partial Public Class Form1
 
     '**************************************************************************************************
 
-    Private Sub TextoDeEjemploParaNumerosToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MenuEjemploNumeros.Click
+    Private Sub MenuEjemploNumeros_Click(sender As System.Object, e As System.EventArgs) Handles MenuEjemploNumeros.Click
         GuardaConfiguracion(TiposDeEjemplos.Numeros)
     End Sub
 
-    Private Sub TextoDeEjemploParaMayusculasToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MenuEjemploMayusculas.Click
+    Private Sub MenuEjemploMayusculas_Click(sender As System.Object, e As System.EventArgs) Handles MenuEjemploMayusculas.Click
         GuardaConfiguracion(TiposDeEjemplos.Mayusculas)
     End Sub
 
-    Private Sub TextoDeEjemploParaMinusculasToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MenuEjemploMinusculas.Click
+    Private Sub MenuEjemploMinusculas_Click(sender As System.Object, e As System.EventArgs) Handles MenuEjemploMinusculas.Click
         GuardaConfiguracion(TiposDeEjemplos.Minusculas)
     End Sub
 
     '**************************************************************************************************
 
-    Private Sub AcercaDeToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MenuAcercaDe.Click
+    Private Sub MenuAcercaDe_Click(sender As System.Object, e As System.EventArgs) Handles MenuAcercaDe.Click
         PresentaAcerca()
     End Sub
 
