@@ -32,8 +32,8 @@ Partial Public Class Form1
         ' Se inicia el formulario y se preparan los controles
         ' ******************************************************************************************
 
-        Dim Pub As New InstalledFontCollection
-        Dim Familia() As FontFamily = Pub.Families
+        Dim FuentesInstaladas As New InstalledFontCollection
+        Dim Familia() As FontFamily = FuentesInstaladas.Families
         Dim Fuentes As FontFamily
 
         Dim i As Integer
@@ -44,8 +44,8 @@ Partial Public Class Form1
             ' Those families are left out of the list instead of stopping the load.
             Fuentes = DirectCast(Familia(i), FontFamily)
             Try
-                Dim Prueba2 As New Font(Fuentes.Name, 8)
-                Prueba2.Dispose()
+                Dim Prueba As New Font(Fuentes.Name, 8)
+                Prueba.Dispose()
                 NombreFuente.Items.Add(Fuentes.Name)
             Catch ex As System.Exception
             End Try

@@ -46,7 +46,7 @@ Partial Public Class Form1
 
     Private Sub CreaDigitos()
         Dim a, tx, ty, Px, Py, Ic As Integer
-        Dim PuntoInflexion, Punto_Inflexion As Integer
+        Dim PuntoInflexion, AltoPar As Integer
         Dim Caracteres(,,) As Byte
         Dim x, y As Integer
         Dim yd As Double
@@ -137,9 +137,9 @@ Partial Public Class Form1
         TamañoAuxiliarInferior = 1.7
 
         If ty Mod 2 <> 0 Then
-            Punto_Inflexion = 0
+            AltoPar = 0
         Else
-            Punto_Inflexion = 1
+            AltoPar = 1
         End If
 
         ' Example: thickness 5 gives 2, which is the overlap of the vertical strokes past the
@@ -271,7 +271,7 @@ Partial Public Class Form1
                 If D(i).L1 Then
                     Ic = 0
                     For x = tx To tx - TamañoCaracter + 1 Step -1
-                        For yd = Ic + 1 To ty / 2 - TamañoAuxiliar - (Ic - Punto_Inflexion) / 2
+                        For yd = Ic + 1 To ty / 2 - TamañoAuxiliar - (Ic - AltoPar) / 2
                             Bi.SetPixel(x - 1 + Px, yd + Py, ColorDigitos)
                             Caracteres(i, x - 1, yd) = 1
                         Next
@@ -282,7 +282,7 @@ Partial Public Class Form1
                 If D(i).L3 Then
                     Ic = 0
                     For x = 1 To TamañoCaracter
-                        For yd = Ic + 1 To ty / 2 - TamañoAuxiliar - (Ic - Punto_Inflexion) / 2
+                        For yd = Ic + 1 To ty / 2 - TamañoAuxiliar - (Ic - AltoPar) / 2
                             Bi.SetPixel(x - 1 + Px, yd + Py, ColorDigitos)
                             Caracteres(i, x - 1, yd) = 1
                         Next
@@ -293,7 +293,7 @@ Partial Public Class Form1
                 If D(i).L2 Then
                     Ic = 0
                     For x = tx To tx - TamañoCaracter + 1 Step -1
-                        For y = ty / 2 + TamañoAuxiliarInferior + (Ic - Punto_Inflexion) * 0.5 + Punto_Inflexion To ty - 1 - Ic Step 1
+                        For y = ty / 2 + TamañoAuxiliarInferior + (Ic - AltoPar) * 0.5 + AltoPar To ty - 1 - Ic Step 1
                             Bi.SetPixel(x - 1 + Px, y - 1 + Py, ColorDigitos)
                             Caracteres(i, x - 1, y - 1) = 1
                         Next
@@ -304,7 +304,7 @@ Partial Public Class Form1
                 If D(i).L4 Then
                     Ic = 0
                     For x = 1 To TamañoCaracter
-                        For y = ty * 0.5 + TamañoAuxiliarInferior + (Ic - Punto_Inflexion) * 0.5 + Punto_Inflexion To ty - 1 - Ic Step 1
+                        For y = ty * 0.5 + TamañoAuxiliarInferior + (Ic - AltoPar) * 0.5 + AltoPar To ty - 1 - Ic Step 1
                             Bi.SetPixel(x - 1 + Px, y - 1 + Py, ColorDigitos)
                             Caracteres(i, x - 1, y - 1) = 1
                         Next
@@ -381,10 +381,10 @@ Partial Public Class Form1
 
         Dim a, TamañoFuenteImagen, Menor_X, Menor_Y As Integer
         Dim TamañoEntrada As Single
-        Dim KFont As FontStyle
+        Dim EstiloFuente As FontStyle
         Dim NuevaFuente As Font
         Dim AutoT, AutoCH, AutoCV, EMargen As Boolean
-        Dim TFH As Integer
+        Dim AltoFuenteImagen As Integer
         Dim A_w, A_h As Integer
         Dim Bi As Bitmap
         Dim g As Graphics
@@ -407,10 +407,10 @@ Partial Public Class Form1
 
             ' Nothing here is FontStyle.Regular (0). Bold and Italic are separate bits, so adding
             ' them combines the styles.
-            KFont = Nothing
-            If CNegrita.Checked Then KFont = KFont + FontStyle.Bold
-            If CCursiva.Checked Then KFont = KFont + FontStyle.Italic
-            NuevaFuente = New Font(NombreFuente.SelectedItem.ToString, TamañoEntrada, KFont)
+            EstiloFuente = Nothing
+            If CNegrita.Checked Then EstiloFuente = EstiloFuente + FontStyle.Bold
+            If CCursiva.Checked Then EstiloFuente = EstiloFuente + FontStyle.Italic
+            NuevaFuente = New Font(NombreFuente.SelectedItem.ToString, TamañoEntrada, EstiloFuente)
 
             If ONumeros.Checked Then
                 ' NumeroCaracteres is the last index, not a count: 9 covers '0'..'9' and 25 covers
@@ -439,15 +439,15 @@ Partial Public Class Form1
             ' loops stay inside. Example: size 20 measures 0..30 x 0..34. Ink beyond that is not
             ' seen.
             TamañoFuenteImagen = BTamañoFuente.Value * 1.5 'Tamaño fuente imagen
-            TFH = BTamañoFuente.Value * 1.7
+            AltoFuenteImagen = BTamañoFuente.Value * 1.7
 
-            Bi = New Bitmap(TamañoFuenteImagen + 1, TFH + 1)
+            Bi = New Bitmap(TamañoFuenteImagen + 1, AltoFuenteImagen + 1)
             g = Graphics.FromImage(Bi)
             For x = 0 To NumeroCaracteres
                 g.Clear(Color.White)
                 g.DrawString(Chr(x + ComienzoAcsii), NuevaFuente, Brushes.Black, 0, 0)
                 Fuente(x).Clear()
-                For y = 0 To TFH
+                For y = 0 To AltoFuenteImagen
                     For a = 0 To TamañoFuenteImagen
                         ' Color.FromArgb(255, 255, 255) is compared instead of Color.White because
                         ' Color equality also compares the known-color state, so a pixel read with
@@ -627,7 +627,7 @@ Partial Public Class Form1
 
     Private Sub PresentaImagenes()
 
-        Dim x, y, a, IndiceCaracter, CIO, EFMC, AHE, AVE As Integer
+        Dim x, y, a, IndiceCaracter, SeparacionEjemplo, AnchoEjemplo, AltoEjemplo, YEjemplo As Integer
         Dim XEjemplo As Integer
         Dim Bi As Bitmap
         Dim g As Graphics
@@ -655,14 +655,14 @@ Partial Public Class Form1
         ' Sample glyphs are drawn at double size unless that would exceed 80 pixels high. Only
         ' segment digits get a 4-pixel gap.
         If TamañoY * 2 > 80 Then a = 1
-        If ODigitos1.Checked Or ODigitos2.Checked Then CIO = 4
-        EFMC = a * (TamañoX + 1)
-        AHE = a * (TamañoY + 1)
+        If ODigitos1.Checked Or ODigitos2.Checked Then SeparacionEjemplo = 4
+        AnchoEjemplo = a * (TamañoX + 1)
+        AltoEjemplo = a * (TamañoY + 1)
 
-        Bi = New Bitmap(EFMC, AHE)
+        Bi = New Bitmap(AnchoEjemplo, AltoEjemplo)
         g = Graphics.FromImage(Bi)
 
-        AVE = MargenSuperior + (BTamañoY.Maximum * 3.2)
+        YEjemplo = MargenSuperior + (BTamañoY.Maximum * 3.2)
 
         ' This is the number of sample glyphs that fit in about 450 pixels, capped to the last
         ' character of the sample text. Example: TamañoX 9 at scale 2 gives 25.
@@ -670,7 +670,7 @@ Partial Public Class Form1
         If CaracteresEjemplo > TextoEjemplo(0).Length - 1 Then CaracteresEjemplo = TextoEjemplo(0).Length - 1
 
         For i = 0 To CaracteresEjemplo
-            XEjemplo = MargenIzquierdo + ((EFMC + CIO) * i)
+            XEjemplo = MargenIzquierdo + ((AnchoEjemplo + SeparacionEjemplo) * i)
 
             If i + 1 <= TextoEjemplo(0).Length Then
 
@@ -686,11 +686,11 @@ Partial Public Class Form1
                         Next
                     Next
                 End If
-                CreateGraphics.DrawImage(Bi, XEjemplo, AVE, EFMC, AHE)
+                CreateGraphics.DrawImage(Bi, XEjemplo, YEjemplo, AnchoEjemplo, AltoEjemplo)
 
                 ' Characters outside the set get no hit rectangle.
                 If IndiceCaracter > -1 And IndiceCaracter <= NumeroCaracteres Then
-                    PosicionEjemplo(i) = New Rectangle(XEjemplo, AVE, EFMC, AHE)
+                    PosicionEjemplo(i) = New Rectangle(XEjemplo, YEjemplo, AnchoEjemplo, AltoEjemplo)
                     AsciiEjemplo(i) = IndiceCaracter
                 Else
                     PosicionEjemplo(i) = Nothing

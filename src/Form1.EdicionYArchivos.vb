@@ -345,7 +345,7 @@ Partial Public Class Form1
             Else
                 BitsPorByte = 6
             End If
-            Dim PixelesTotales As Integer = BitsPorByte - 1
+            Dim BitMasAlto As Integer = BitsPorByte - 1
             ' Number of horizontal bytes per row, rounded up. With 10 pixels and 6 bits: Int(10/6
             ' + 0.999) = 2, so the end is 2 * 6 - 1 = 11, giving X = 0 and 6, i.e. two bytes.
             PosicionXFinal = CInt(Int(((TamañoX + 1) / BitsPorByte) + 0.999) * (BitsPorByte) - 1)
@@ -365,13 +365,13 @@ Partial Public Class Form1
                     For PosicionX As Integer = 0 To PosicionXFinal Step BitsPorByte
 
                         ValorHexadecimal = 0
-                        For Multiplicador As Integer = 0 To PixelesTotales
+                        For Multiplicador As Integer = 0 To BitMasAlto
                             If PosicionX + Multiplicador <= TamañoX Then
                                 If Imagen(Indice).GetPixel(PosicionX + Multiplicador, PosicionY) <> Color.FromArgb(255, 255, 255) Then
                                     ' In this layout the leftmost pixel of each group is the
                                     ' highest bit, 32 with 6 bits or 128 with 8. Pixels beyond
                                     ' TamañoX stay zero as padding.
-                                    ValorHexadecimal = CShort(ValorHexadecimal + Math.Pow(2, PixelesTotales - Multiplicador))
+                                    ValorHexadecimal = CShort(ValorHexadecimal + Math.Pow(2, BitMasAlto - Multiplicador))
                                 End If
                             End If
                         Next Multiplicador
@@ -382,7 +382,7 @@ Partial Public Class Form1
                         If BitsPorByte = 6 And Modo = ModoCodigo.Binario Then Linea = Linea & "00" 'En codigo 6963 no se utilizas los 2 bits de arriba
                         Select Case Modo
                             Case ModoCodigo.Binario
-                                For PosicionBinario As Integer = PixelesTotales To 0 Step -1
+                                For PosicionBinario As Integer = BitMasAlto To 0 Step -1
                                     If ValorHexadecimal >= Math.Pow(2, PosicionBinario) Then
                                         ValorHexadecimal = CShort(ValorHexadecimal - Math.Pow(2, PosicionBinario))
                                         Linea = Linea & "1"

@@ -72,7 +72,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Public Structure Di
+    Public Structure SegmentosDigito
         Dim A1 As Boolean
         Dim A2 As Boolean
         Dim A3 As Boolean

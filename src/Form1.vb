@@ -110,7 +110,7 @@ Partial Public Class Form1
     Private MsgComienzoEtiquetas(1) As String
     Private MsgGuardarLosCambios(1) As String
     Private UltimoEsDigito As Boolean
-    Private D(9) As Form1.Di
+    Private D(9) As Form1.SegmentosDigito
     Private Fuente(25) As Form1.ClaseFuente
 
     ''' <summary>
