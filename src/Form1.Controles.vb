@@ -42,7 +42,7 @@ Partial Public Class Form1
         For i = 0 To Familia.Length - 1
             ' The Font constructor throws for families that cannot be drawn in the regular style.
             ' Those families are left out of the list instead of stopping the load.
-            Fuentes = DirectCast(Familia(i), FontFamily)
+            Fuentes = Familia(i)
             Try
                 Dim Prueba As New Font(Fuentes.Name, 8)
                 Prueba.Dispose()
@@ -65,7 +65,7 @@ Partial Public Class Form1
         NombreFuente.SelectedItem = "Microsoft Sans Serif"
 
         ' Carga el valor que se ha podido introducir en la línea de comando (Llamada)
-        Llamada = Command.ToString
+        Llamada = Command()
         ' Compruebo si el parámetro es un archivo con la ruta entre "
         If Llamada <> "" Then
 

@@ -566,20 +566,12 @@ Partial Public Class Form1
                     ' rounding. Example: cell 20 and ink width 9 give 11 / 2.1 = 5.24, so 5.
                     Px = (((TamañoX + 1) - Fuente(x).Width) / 2.1)
                 Else
-                    If AutoT Then
-                        Px = PosicionInicialX
-                    Else
-                        Px = PosicionInicialX
-                    End If
+                    Px = PosicionInicialX
                 End If
                 If AutoCV Then
                     Py = (((TamañoY + 1) - Fuente(x).Height) / 2.1)
                 Else
-                    If AutoT Then
-                        Py = PosicionInicialY
-                    Else
-                        Py = PosicionInicialY
-                    End If
+                    Py = PosicionInicialY
                 End If
 
                 ' Subtracting the glyph's own left edge puts its ink at Px. Subtracting Menor_X
@@ -791,7 +783,7 @@ Partial Public Class Form1
         Dim x As Integer
         Dim Punto As Point
 
-        Punto = New Point(e.Location)
+        Punto = e.Location
 
         ' A click selects a glyph only when EditaCaracter returns False.
         If Not EditaCaracter(Punto) Then

@@ -175,7 +175,7 @@ Partial Public Class Form1
             DirectorioArchivos = IO.Path.GetDirectoryName(SaveFile.FileName) : GuardaConfiguracion(TiposDeEjemplos.Directorio)
             ' The file is opened for Append, so an existing file is deleted first. Otherwise the
             ' new font would be appended after the old one.
-            If CStr(Dir(SaveFile.FileName)) <> "" Then Kill(SaveFile.FileName)
+            If Dir(SaveFile.FileName) <> "" Then Kill(SaveFile.FileName)
             FileOpen(1, SaveFile.FileName, OpenMode.Append, OpenAccess.Write)
             ' Blank first line, skipped on load as a comment line.
             Print(1, "" & vbNewLine)
@@ -476,7 +476,7 @@ Partial Public Class Form1
         ' The settings file holds three sample texts, the file directory and the language flag, in
         ' that order.
         Dim Archivo As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\K2FontLCD.txt"
-        If CStr(Dir(Archivo)) <> "" Then
+        If Dir(Archivo) <> "" Then
             FileOpen(2, Archivo, OpenMode.Input, OpenAccess.Read)
             TextoEjemplo(1) = LineInput(2)
             TextoEjemplo(2) = LineInput(2)
@@ -520,7 +520,7 @@ Partial Public Class Form1
         End If
         Dim Archivo As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\K2FontLCD.txt"
 
-        If CStr(Dir(Archivo)) <> "" Then Kill(Archivo)
+        If Dir(Archivo) <> "" Then Kill(Archivo)
         FileOpen(3, Archivo, OpenMode.Output, OpenAccess.Write)
         Print(3, TextoEjemplo(1) & vbNewLine)
         Print(3, TextoEjemplo(2) & vbNewLine)

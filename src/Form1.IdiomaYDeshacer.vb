@@ -56,8 +56,6 @@ Partial Public Class Form1
 
         Else
 
-            Dim regWin As New UtilRegistry
-
             'ES ADMINISTRADOR 
 
             If MenuAsociarArchivos.Checked Then

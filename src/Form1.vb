@@ -110,8 +110,8 @@ Partial Public Class Form1
     Private MsgComienzoEtiquetas(1) As String
     Private MsgGuardarLosCambios(1) As String
     Private UltimoEsDigito As Boolean
-    Private D(9) As Form1.SegmentosDigito
-    Private Fuente(25) As Form1.ClaseFuente
+    Private D(9) As SegmentosDigito
+    Private Fuente(25) As ClaseFuente
 
     ''' <summary>
     ''' The WithEvents controls stay Nothing until InitializeComponent assigns them, so no control
