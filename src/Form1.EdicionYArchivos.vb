@@ -258,7 +258,7 @@ Partial Public Class Form1
         ' TamañoX and TamañoY are the last pixel index, not the count. The Y trackbar is inverted:
         ' TamañoY = 15 puts it at 49.
         BTamañoX.Value = TamañoX + 1 'TAMAÑO EN X
-        BTamañoY.Value = 64 - TamañoY 'TAMAÑO EN Y
+        BTamañoY.Value = BTamañoY.Maximum - TamañoY 'TAMAÑO EN Y
         BPosicionInicialX.Value = CInt(LineInput(1))
         BPosicionInicialY.Value = CInt(LineInput(1))
         BTamañoFuente.Value = CInt(LineInput(1))
@@ -501,9 +501,9 @@ Partial Public Class Form1
         If ODigitos1.Checked Or ODigitos2.Checked Then TextoEjemplo(0) = "0123456789"
     End Sub
     Private Sub GuardaConfiguracion(ByVal Tipo As TiposDeEjemplos)
-        ' Types 0 and Idioma only rewrite the settings file. Any other type first asks for a new
+        ' Directorio and Idioma only rewrite the settings file. Any other type first asks for a new
         ' sample text.
-        If CInt(Tipo) <> 0 And Tipo <> TiposDeEjemplos.Idioma Then
+        If Tipo <> TiposDeEjemplos.Directorio And Tipo <> TiposDeEjemplos.Idioma Then
             CargaConfiguracion()
             Dim Aux As String = InputBox("Texto de ejemplo", "Texto de ejemplo", TextoEjemplo(CInt(Tipo)))
             ' An empty answer, which is also what InputBox returns on Cancel, leaves everything
@@ -528,7 +528,7 @@ Partial Public Class Form1
         Print(3, DirectorioArchivos & vbNewLine)
         Print(3, MenuEspañol.Checked)
         FileClose(3)
-        If BGuardar.Enabled And CInt(Tipo) <> 0 And Tipo <> TiposDeEjemplos.Idioma Then PresentaImagenes()
+        If BGuardar.Enabled And Tipo <> TiposDeEjemplos.Directorio And Tipo <> TiposDeEjemplos.Idioma Then PresentaImagenes()
 
     End Sub
 
